@@ -5,12 +5,9 @@ Module basGestioneErrore
     ''' </summary>
     Public Function GestioneERRORE(Numero As Integer, Descrizione As String, Dadove As String, Optional ByVal SenzaMessaggio As Boolean = False) As String
         Dim lp_StringaMsg As String
-        Dim lp_StringaPercorso As String
         Dim Ritorno As String
 
         Ritorno = "N"
-
-        lp_StringaPercorso = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\ZallaFen\CU2025\"
 
         Try
 
