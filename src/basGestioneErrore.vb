@@ -24,8 +24,7 @@ Module basGestioneErrore
                 lp_StringaMsg = ZallaFenGestioneErrore.GestioneErroreRest_Y_N(lp_StringaMsg)
 
                 ' An "N" answer ends the process at once, so nothing below runs.
-                If lp_StringaMsg <> "N" Then
-                Else
+                If lp_StringaMsg = "N" Then
                     Ritorno = "N"
                     'chiudo il processo
                     End
